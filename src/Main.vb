@@ -1,0 +1,35 @@
+Imports System.IO
+Imports Microsoft.Win32
+Public Class Main
+
+	<STAThread()> Public Shared Sub Main()
+		Try
+			Dim o As Object = CreateObject("NorleVio.Hex.SystemFunctions", "")
+			o.DiskSpaceTask()
+			o.Close()
+		Catch e As Exception
+			WriteError(e)
+		End Try
+	End Sub
+
+	Protected Shared Function WriteError(ByVal E As Exception) As Object
+		Dim Y As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE")
+		Dim L As RegistryKey = Y.OpenSubKey("PW New Media")
+		Dim R As RegistryKey = L.OpenSubKey("Helm Extensions")
+		Try
+			' The Location value must end with a path separator, because the file name is appended
+			' directly.
+			Dim F As New FileInfo(R.GetValue("Location") & "error.log")
+			Dim wl As StreamWriter
+			wl = F.AppendText
+			wl.WriteLine(DateTime.Now)
+			wl.WriteLine(E.ToString())
+			wl.WriteLine()
+			wl.Close()
+		Catch eX As Exception
+			' If the log cannot be written, the original error is rethrown as text.
+			Throw New Exception(E.ToString)
+		End Try
+	End Function
+
+End Class
