@@ -5,8 +5,11 @@ Public Class Main
 	<STAThread()> Public Shared Sub Main()
 		Try
 			Dim o As Object = CreateObject("NorleVio.Hex.SystemFunctions", "")
-			o.DiskSpaceTask()
-			o.Close()
+			Try
+				o.DiskSpaceTask()
+			Finally
+				o.Close()
+			End Try
 		Catch e As Exception
 			WriteError(e)
 		End Try
@@ -15,12 +18,12 @@ Public Class Main
 	Protected Shared Function WriteError(ByVal E As Exception) As Object
 		Dim Y As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE")
 		Dim L As RegistryKey = Y.OpenSubKey("PW New Media")
-		Dim R As RegistryKey = L.OpenSubKey("Helm Extensions")
+		Dim R As RegistryKey = L?.OpenSubKey("Helm Extensions")
+		Dim wl As StreamWriter
 		Try
 			' The Location value must end with a path separator, because the file name is appended
 			' directly.
 			Dim F As New FileInfo(R.GetValue("Location") & "error.log")
-			Dim wl As StreamWriter
 			wl = F.AppendText
 			wl.WriteLine(DateTime.Now)
 			wl.WriteLine(E.ToString())
@@ -29,6 +32,11 @@ Public Class Main
 		Catch eX As Exception
 			' If the log cannot be written, the original error is rethrown as text.
 			Throw New Exception(E.ToString)
+		Finally
+			wl?.Close()
+			R?.Close()
+			L?.Close()
+			Y.Close()
 		End Try
 	End Function
 
