@@ -15,7 +15,7 @@ Public Class Main
 		End Try
 	End Sub
 
-	Protected Shared Function WriteError(ByVal E As Exception) As Object
+	Protected Shared Sub WriteError(ByVal E As Exception)
 		Dim Y As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE")
 		Dim L As RegistryKey = Y.OpenSubKey("PW New Media")
 		Dim R As RegistryKey = L?.OpenSubKey("Helm Extensions")
@@ -38,6 +38,6 @@ Public Class Main
 			L?.Close()
 			Y.Close()
 		End Try
-	End Function
+	End Sub
 
 End Class
