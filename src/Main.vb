@@ -16,14 +16,14 @@ Public Class Main
 	End Sub
 
 	Protected Shared Sub WriteError(ByVal E As Exception)
-		Dim Y As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE")
-		Dim L As RegistryKey = Y.OpenSubKey("PW New Media")
-		Dim R As RegistryKey = L?.OpenSubKey("Helm Extensions")
+		Dim Software As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE")
+		Dim Vendor As RegistryKey = Software.OpenSubKey("PW New Media")
+		Dim Product As RegistryKey = Vendor?.OpenSubKey("Helm Extensions")
 		Dim wl As StreamWriter
 		Try
 			' The Location value must end with a path separator, because the file name is appended
 			' directly.
-			Dim F As New FileInfo(R.GetValue("Location") & "error.log")
+			Dim F As New FileInfo(Product.GetValue("Location") & "error.log")
 			wl = F.AppendText
 			wl.WriteLine(DateTime.Now)
 			wl.WriteLine(E.ToString())
@@ -34,9 +34,9 @@ Public Class Main
 			Throw New Exception(E.ToString)
 		Finally
 			wl?.Close()
-			R?.Close()
-			L?.Close()
-			Y.Close()
+			Product?.Close()
+			Vendor?.Close()
+			Software.Close()
 		End Try
 	End Sub
 
